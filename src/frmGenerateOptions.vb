@@ -45,7 +45,7 @@ Public Class frmGenerateOptions
             'save the settings off
             My.Settings.LastSaveImage = dlgSaveImage.FileName
 
-            CreateWaveformImage(files.ToArray, dlgSaveImage.FileName, volumeLevels.ToArray, speedAdjustments.ToArray, waveformOffsets.ToArray)
+            BassFunctions.CreateWaveformImage(files.ToArray, dlgSaveImage.FileName, volumeLevels.ToArray, speedAdjustments.ToArray, waveformOffsets.ToArray)
 
             ' Opens the saved image with the program Windows associates with its extension.
             Process.Start(dlgSaveImage.FileName)
