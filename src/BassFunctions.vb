@@ -309,17 +309,18 @@ Public Class BassFunctions
         Dim levels As WaveForm.WaveBuffer.Level() = WaveformData.Wave.data
         For i As Integer = 0 To CInt(WaveformData.Wave.data.Length - 1)
             If levels(i).left = Short.MinValue Then
-                ' Running mean, new = (old * i + x) / (i + 1). For example, old 100 at i = 1 with
-                ' x = 200 gives 150.
-                averageLevel = ((averageLevel * i) + Short.MaxValue) / (i + 1)
+                ' Running mean of both channels, new = (old * n + x) / (n + 1) with n values before
+                ' it: 2 * i before the left, 2 * i + 1 before the right. For example, old 100 at
+                ' n = 1 with x = 200 gives 150.
+                averageLevel = ((averageLevel * (2 * i)) + Short.MaxValue) / (2 * i + 1)
             Else
-                averageLevel = ((averageLevel * i) + Math.Abs(WaveformData.Wave.data(i).left)) / (i + 1)
+                averageLevel = ((averageLevel * (2 * i)) + Math.Abs(WaveformData.Wave.data(i).left)) / (2 * i + 1)
             End If
 
             If levels(i).right = Short.MinValue Then
-                averageLevel = ((averageLevel * i) + Short.MaxValue) / (i + 1)
+                averageLevel = ((averageLevel * (2 * i + 1)) + Short.MaxValue) / (2 * i + 2)
             Else
-                averageLevel = ((averageLevel * i) + Math.Abs(WaveformData.Wave.data(i).right)) / (i + 1)
+                averageLevel = ((averageLevel * (2 * i + 1)) + Math.Abs(WaveformData.Wave.data(i).right)) / (2 * i + 2)
             End If
         Next
 
@@ -456,6 +457,7 @@ Public Class BassFunctions
         infoItem.Type = PropertyTypeEnum.AsciiString
         infoItem.Len = tmpByte.Length
         infoItem.Value = tmpByte
+        Try
         combinedImage.SetPropertyItem(infoItem)
 
         ' Set the "comments"
@@ -467,6 +469,9 @@ Public Class BassFunctions
         infoItem.Len = tmpByte.Length
         infoItem.Value = tmpByte
         combinedImage.SetPropertyItem(infoItem)
+        Catch ex As NotSupportedException
+            ' The graphics library holds no property items (libgdiplus): the image is saved without the tags.
+        End Try
 
         Dim jpegCodec As ImageCodecInfo = ImageCodecInfo.GetImageEncoders().First(Function(x) x.MimeType = "image/jpeg")
         Dim parameters As New EncoderParameters()

@@ -426,9 +426,9 @@ Public Class frmMain
 
         'Populate sub nodes with relevant folders
         For i = 0 To folders.Count - 1
-            rtSubnode = New TreeNode(folders(i).ToString)
+            rtSubnode = New TreeNode(folders(i).Name)
             ' The key is the folder name so SelectTreeNode can find it with Nodes.Find.
-            rtSubnode.Name = folders(i).ToString
+            rtSubnode.Name = folders(i).Name
             rtSubnode.Tag = folders(i)
             Try
                 If folders(i).EnumerateDirectories().GetEnumerator.MoveNext Then

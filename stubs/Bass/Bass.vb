@@ -186,7 +186,7 @@ Namespace Un4seen.Bass
         Friend Function Read(buffer As Byte(), count As Integer) As Integer
             count = CInt(Math.Min(Math.Min(count, buffer.Length), Length - Position)) And Not 1
             If count <= 0 Then Return 0
-            Dim raw(count \ 2 * bytesPerSample - 1) As Byte
+            Dim raw((count \ 2) * bytesPerSample - 1) As Byte
             Dim got As Integer = 0
             Do While got < raw.Length
                 Dim n As Integer = source.Read(raw, got, raw.Length - got)
