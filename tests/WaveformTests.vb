@@ -2,8 +2,6 @@
 Imports Un4seen.Bass.Misc
 
 Public Class WaveformTests
-    Private Shared ReadOnly Settings As CDWaveform.My.MySettings = CDWaveform.My.MySettings.Default
-
     <Fact>
     Public Sub SaveThenLoadKeepsLevelsAndMarkers()
         Dim wfFile As String = MakeWaveformFile(NewFolder(), "x", 1, 16384, New List(Of Double) From {0.4, 1})
