@@ -49,3 +49,18 @@ Public Module TestAudio
         Return wfFile
     End Function
 End Module
+
+Public Module TestForms
+    ''' <summary>Runs action once on the first shown form of type T, for a dialog that a click opens.</summary>
+    Public Sub WhenShown(Of T As Form)(action As Action(Of T))
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog As T = Application.OpenForms.OfType(Of T).FirstOrDefault
+                                   If dialog IsNot Nothing AndAlso dialog.Visible Then
+                                       timer.Dispose()
+                                       action(dialog)
+                                   End If
+                               End Sub
+        timer.Start()
+    End Sub
+End Module
