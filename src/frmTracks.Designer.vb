@@ -34,7 +34,7 @@ Partial Class frmTracks
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(220, 30)
         Me.Label1.TabIndex = 0
-        Me.Label1.Text = "Select the tracks to process, in the order to join them."
+        Me.Label1.Text = "Select the tracks to process."
         '
         'lstTracks
         '
