@@ -9,7 +9,7 @@ Public Class ImageTests
     End Function
 
     <Fact>
-    Public Sub ImageHasTheWaveformInTheFirstColourTrackLinesAndLegend()
+    Public Sub ImageHasTheWaveformInTheFirstColourTrackLinesWhenOnAndLegend()
         Dim folder As String = NewFolder()
         Dim wfFile As String = MakeWaveformFile(folder, "x", 5, 16384, New List(Of Double) From {2, 5})
         Dim jpg As String = Path.Combine(folder, "x.jpg")
@@ -30,20 +30,14 @@ Public Class ImageTests
             Assert.True(Near(image.GetPixel(10, size.Height + 19), Settings.WaveformColor1))
             Assert.Contains(Enumerable.Range(20, 100), Function(x) Near(image.GetPixel(x, size.Height + 16), Color.White))
         End Using
-    End Sub
 
-    <Fact>
-    Public Sub NoTrackLinesWhenTheOptionIsOff()
-        Dim folder As String = NewFolder()
-        Dim wfFile As String = MakeWaveformFile(folder, "x", 5, 16384, New List(Of Double) From {2, 5})
-        Dim jpg As String = Path.Combine(folder, "x.jpg")
+        ' With "Draw track boundary lines" off there is no line
         Settings.DrawTrackBoundaries = False
         Try
             BassFunctions.CreateWaveformImage({wfFile}, jpg)
         Finally
             Settings.DrawTrackBoundaries = True
         End Try
-
         Using image As New Bitmap(jpg)
             Assert.True(Near(image.GetPixel(Settings.WaveformSize.Width * 2 \ 5, 20), Color.Black))
         End Using
