@@ -94,13 +94,13 @@ Namespace Un4seen.Bass
         End Function
 
         Public Shared Function BASS_StreamFree(handle As Integer) As Boolean
-            Dim stream As DecodeStream = GetChannel(Of DecodeStream)(handle)
-            Dim mixer As AddOn.Mix.MixerStream = GetChannel(Of AddOn.Mix.MixerStream)(handle)
-            If stream Is Nothing AndAlso mixer Is Nothing Then Return False
+            ' Streams and mixers are freed; an encoder is not a stream
+            Dim channel As Channel = GetChannel(Of Channel)(handle)
+            If channel Is Nothing Then Return False
             SyncLock channels
                 channels.Remove(handle)
             End SyncLock
-            If stream IsNot Nothing Then stream.Dispose()
+            TryCast(channel, DecodeStream)?.Dispose()
             Return True
         End Function
     End Class
