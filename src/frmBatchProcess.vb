@@ -148,7 +148,12 @@ Public Class frmBatchProcess
             If recursive Then
                 ' Subfolders with the System attribute are skipped.
                 For Each dirinfo In di.GetDirectories.Where(Function(x) Not ((x.Attributes And FileAttributes.System) <> 0))
-                    ProcessFolder(dirinfo.FullName, createImage, recursive, skipPrevious)
+                    Try
+                        ProcessFolder(dirinfo.FullName, createImage, recursive, skipPrevious)
+                    Catch ex As UnauthorizedAccessException
+                        ' A subfolder that can't be listed is logged, and the rest are still processed
+                        bw.ReportProgress(1, String.Format("Error processing {0}: {1}", dirinfo.Name, ex.Message) & vbCrLf)
+                    End Try
 
                     If bw.CancellationPending Then Return
                 Next

@@ -43,7 +43,7 @@ Public Class frmGenerateOptions
 
         If dlgSaveImage.ShowDialog = DialogResult.OK Then
             'save the settings off
-            My.Settings.LastSaveImage = dlgSaveImage.FileName
+            My.Settings.LastSaveImage = IO.Path.GetDirectoryName(dlgSaveImage.FileName)
 
             BassFunctions.CreateWaveformImage(files.ToArray, dlgSaveImage.FileName, volumeLevels.ToArray, speedAdjustments.ToArray, waveformOffsets.ToArray)
 

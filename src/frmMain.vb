@@ -262,7 +262,7 @@ Public Class frmMain
         Next
 
         If fll.Count <> 0 AndAlso dlgSaveImage.ShowDialog() = DialogResult.OK Then
-            My.Settings.LastSaveImage = dlgSaveImage.FileName
+            My.Settings.LastSaveImage = Path.GetDirectoryName(dlgSaveImage.FileName)
             ' The three Nothing arguments select the defaults used by CreateWaveformImage.
             BassFunctions.CreateWaveformImage(fll.ToArray, dlgSaveImage.FileName, Nothing, Nothing, Nothing)
             ' Opens the saved image in the program associated with its file type.
@@ -540,7 +540,7 @@ Public Class frmMain
 
             bf.Markers = New List(Of Double)   'Reset markers in file
             savePath = dlgSaveWaveform.FileName
-            My.Settings.lastSaveWaveform = savePath
+            My.Settings.lastSaveWaveform = Path.GetDirectoryName(savePath)
             DisableForm()
 
             ' A new worker is created for every run. Assigning to the WithEvents field attaches
@@ -585,7 +585,7 @@ Public Class frmMain
 
             bf.Markers = New List(Of Double)   'Reset markers in file
             savePath = dlgSaveWaveform.FileName
-            My.Settings.lastSaveWaveform = savePath
+            My.Settings.lastSaveWaveform = Path.GetDirectoryName(savePath)
             DisableForm()
 
             bw = New BackgroundWorker
