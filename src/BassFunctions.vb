@@ -69,14 +69,12 @@ Public Class BassFunctions
             bw.Write(binaryData.Length)
             bw.Write(binaryData)
 
-            ' Get markers
-            If Not Markers Is Nothing Then
-                Using ms As New MemoryStream
-                    Dim bf As New BinaryFormatter
-                    bf.Serialize(ms, Markers)
-                    binaryData = ms.ToArray
-                End Using
-            End If
+            ' Get markers; with none, an empty list is saved so that Load can read the block
+            Using ms As New MemoryStream
+                Dim bf As New BinaryFormatter
+                bf.Serialize(ms, If(Markers, New List(Of Double)))
+                binaryData = ms.ToArray
+            End Using
 
             ' Write the markers
             bw.Write(binaryData.Length)
@@ -102,26 +100,28 @@ Public Class BassFunctions
 
         fs = File.OpenRead(filename)
 
-        If fs.Length > 0 Then
-            Dim br As New BinaryReader(fs)
-            Dim binaryData As Byte()
-            Dim length As Integer
+        Try
+            If fs.Length > 0 Then
+                Dim br As New BinaryReader(fs)
+                Dim binaryData As Byte()
+                Dim length As Integer
 
-            ' Waveform
-            length = br.ReadInt32
-            binaryData = br.ReadBytes(length)
-            result.WaveformData = New WaveForm()
-            result.WaveformData.WaveFormLoadFromMemory(binaryData)
+                ' Waveform
+                length = br.ReadInt32
+                binaryData = br.ReadBytes(length)
+                result.WaveformData = New WaveForm()
+                result.WaveformData.WaveFormLoadFromMemory(binaryData)
 
-            ' Markers
-            length = br.ReadInt32
-            binaryData = br.ReadBytes(length)
-            Dim bf As New BinaryFormatter
-            bf.Binder = New MarkersBinder()
-            result.Markers = TryCast(bf.Deserialize(New MemoryStream(binaryData)), List(Of Double))
-        End If
-
-        fs.Close()
+                ' Markers
+                length = br.ReadInt32
+                binaryData = br.ReadBytes(length)
+                Dim bf As New BinaryFormatter
+                bf.Binder = New MarkersBinder()
+                result.Markers = TryCast(bf.Deserialize(New MemoryStream(binaryData)), List(Of Double))
+            End If
+        Finally
+            fs.Close()
+        End Try
 
         Return result
     End Function
@@ -134,6 +134,8 @@ Public Class BassFunctions
         command = String.Format("open ""{0}"" type cdaudio alias cd wait shareable", drive)
         mciSendString(command, aliasName, 0, 0)
         command = "set cd door open"
+        mciSendString(command, aliasName, 0, 0)
+        command = "close cd"
         mciSendString(command, aliasName, 0, 0)
     End Sub
 
@@ -168,6 +170,8 @@ Public Class BassFunctions
         For Each trackNumber As Integer In sequence
             ' Create CD stream, decode
             streamHandle = BassCd.BASS_CD_StreamCreate(driveNumber, trackNumber - 1, BASSFlag.BASS_STREAM_DECODE)
+            ' A track that can't be opened as audio, such as a data track, is skipped
+            If streamHandle = 0 Then Continue For
 
             ' Get length of song
             Dim len As Long = Bass.BASS_ChannelGetLength(streamHandle)
@@ -248,10 +252,12 @@ Public Class BassFunctions
                 Bass.BASS_ChannelPlay(streamHandle, False)
 
                 If Bass.BASS_ChannelIsActive(mixerHandle) = BASSActive.BASS_ACTIVE_PLAYING Then
-                    Dim audio As Byte() = New Byte(CInt(len - 1)) {}
+                    ' len is in the file's format; the mixer gives the same time at 44100 Hz stereo
+                    Dim audio As Byte() = New Byte(CInt(Bass.BASS_ChannelSeconds2Bytes(mixerHandle, Bass.BASS_ChannelBytes2Seconds(streamHandle, len)) - 1)) {}
 
-                    ' Get our decoded data. Only plays when decoding
-                    Bass.BASS_ChannelGetData(streamHandle, audio, audio.Length)
+                    ' Get our decoded data from the mixer, in the encoder's format. Only plays when
+                    ' decoding
+                    Bass.BASS_ChannelGetData(mixerHandle, audio, audio.Length)
 
                     ' Write to encoder
                     Un4seen.Bass.AddOn.Enc.BassEnc.BASS_Encode_Write(encoderHandle, audio, audio.Length)
@@ -334,8 +340,8 @@ Public Class BassFunctions
 
         Dim extraSpace As Integer
         ' Each waveform is drawn at its own offset and made narrower by the largest offset. For
-        ' example, with width 800, offsets 0 and 20 and a largest offset of 20, the first image is
-        ' 780 px wide at x = 0.
+        ' example, with width 800, offsets 0 and 20 and a largest offset of 20, both images are
+        ' 780 px wide, the first at x = 0 and the second at x = 20.
         If offset IsNot Nothing Then extraSpace = offset.Max
 
         ' Set the different colours for the waveform
@@ -384,7 +390,7 @@ Public Class BassFunctions
             End With
 
             ' Create the image
-            Dim partialImage As Bitmap = tmp.WaveformData.CreateBitmap(My.Settings.WaveformSize.Width - extraSpace + If(IsNothing(offset), 0, offset(i)), My.Settings.WaveformSize.Height, 0, tmp.WaveformData.FramesRendered, True)
+            Dim partialImage As Bitmap = tmp.WaveformData.CreateBitmap(My.Settings.WaveformSize.Width - extraSpace, My.Settings.WaveformSize.Height, 0, tmp.WaveformData.FramesRendered, True)
 
             ' Draw the image onto the final image
             graphic.DrawImage(partialImage, New Point(If(IsNothing(offset), 0, offset(i)), 0))
@@ -478,5 +484,6 @@ Public Class BassFunctions
         ' JPEG quality is on a 0 to 100 scale.
         parameters.Param(0) = New EncoderParameter(System.Drawing.Imaging.Encoder.Quality, 95)
         combinedImage.Save(saveFilename, jpegCodec, parameters)
+        combinedImage.Dispose()
     End Sub
 End Class

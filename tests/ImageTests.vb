@@ -46,8 +46,8 @@ Public Class ImageTests
     <Fact>
     Public Sub GainAndOffsetReachThePixels()
         Dim folder As String = NewFolder()
-        Dim first As String = MakeWaveformFile(folder, "a", 5, 8192, New List(Of Double))
-        Dim second As String = MakeWaveformFile(folder, "b", 5, 8192, New List(Of Double))
+        Dim first As String = MakeWaveformFile(folder, "a", 5, 8192, New List(Of Double) From {2.5})
+        Dim second As String = MakeWaveformFile(folder, "b", 5, 8192, New List(Of Double) From {2.5})
         Dim jpg As String = Path.Combine(folder, "ab.jpg")
 
         ' As frmGenerateOptions passes them: volume 150% on the first, offset 40 px on the second
@@ -63,6 +63,9 @@ Public Class ImageTests
             ' The second starts 40 px to the right
             Assert.True(image.GetPixel(30, middle - 40).R < 40)
             Assert.True(image.GetPixel(50, middle - 40).R > 90)
+            ' Both are 760 px wide, so the second's track line at 2.5 s is the first's moved 40 px
+            Assert.True(Near(image.GetPixel(380, 20), Color.White))
+            Assert.True(Near(image.GetPixel(420, 20), Color.White))
         End Using
     End Sub
 End Class

@@ -5,28 +5,28 @@ Imports Un4seen.Bass.Misc
 
 Public Module TestAudio
     ''' <summary>
-    ''' Writes a 44.1 kHz 16-bit stereo WAV file of the given length whose samples alternate
-    ''' between +level and -level on each channel.
+    ''' Writes a 16-bit WAV file (44.1 kHz stereo unless told otherwise) of the given length whose
+    ''' samples alternate between +level and -level on each channel; a mono file has the left.
     ''' </summary>
-    Public Sub WriteWav(fileName As String, seconds As Double, left As Short, right As Short)
-        Dim frames As Integer = CInt(44100 * seconds)
+    Public Sub WriteWav(fileName As String, seconds As Double, left As Short, right As Short, Optional rate As Integer = 44100, Optional channels As Short = 2)
+        Dim frames As Integer = CInt(rate * seconds)
         Using writer As New BinaryWriter(File.Create(fileName))
             writer.Write(Text.Encoding.ASCII.GetBytes("RIFF"))
-            writer.Write(36 + frames * 4)
+            writer.Write(36 + frames * channels * 2)
             writer.Write(Text.Encoding.ASCII.GetBytes("WAVEfmt "))
             writer.Write(16)
             writer.Write(CShort(1))
-            writer.Write(CShort(2))
-            writer.Write(44100)
-            writer.Write(44100 * 4)
-            writer.Write(CShort(4))
+            writer.Write(channels)
+            writer.Write(rate)
+            writer.Write(rate * channels * 2)
+            writer.Write(CShort(channels * 2))
             writer.Write(CShort(16))
             writer.Write(Text.Encoding.ASCII.GetBytes("data"))
-            writer.Write(frames * 4)
+            writer.Write(frames * channels * 2)
             For i As Integer = 0 To frames - 1
                 Dim sign As Integer = If(i Mod 2 = 0, 1, -1)
                 writer.Write(CShort(sign * left))
-                writer.Write(CShort(sign * right))
+                If channels = 2 Then writer.Write(CShort(sign * right))
             Next
         End Using
     End Sub

@@ -11,6 +11,9 @@ Public Class WaveformTests
         Assert.Equal(New Double() {0.4, 1}, loaded.Markers)
         Assert.Equal(50, loaded.WaveformData.FramesRendered)
         Assert.All(loaded.WaveformData.Wave.data, Sub(level) Assert.Equal(16384S, level.left))
+
+        ' With no markers, an empty list is saved
+        Assert.Empty(BassFunctions.Load(MakeWaveformFile(NewFolder(), "y", 1, 100, Nothing)).Markers)
     End Sub
 
     <Fact>

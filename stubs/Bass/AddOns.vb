@@ -1,13 +1,61 @@
 ' Stand-in for the BASS library's add-ons (Un4seen.Bass.AddOn.Mix, .Enc, .Flac, .Wma), which no
-' registry here serves. The mixer holds its sources and their format; the encoder writes a PCM WAV
-' file. No served package decodes FLAC or WMA, so those streams are never created (handle 0).
+' registry here serves. The mixer holds its sources and gives their data in its own format; the
+' encoder writes a PCM WAV file. No served package decodes FLAC or WMA, so those streams are never created (handle 0).
 
 Namespace Un4seen.Bass.AddOn.Mix
 
-    ''' <summary>A decoding mixer: its output format and the handles of the sources it holds.</summary>
+    ''' <summary>
+    ''' A decoding mixer: its output format and the handles of the sources it holds. Reading it
+    ''' converts each source to that format, taking for each output frame the source frame at the
+    ''' same time (a mono source fills every channel), and adds the sources up.
+    ''' </summary>
     Friend NotInheritable Class MixerStream
         Inherits Channel
         Friend ReadOnly Sources As New List(Of Integer)
+        ' For each source: the output frames it has given, and the last source frame read
+        Private ReadOnly given As New Dictionary(Of Integer, Long)
+        Private ReadOnly lastFrame As New Dictionary(Of Integer, Byte())
+
+        Friend Function Read(buffer As Byte(), count As Integer) As Integer
+            Dim frames As Integer = Math.Min(count, buffer.Length) \ (Channels * 2)
+            Dim mix(frames * Channels - 1) As Integer
+            Dim produced As Integer = 0
+            For Each handle As Integer In Sources.ToArray
+                Dim source As DecodeStream = Bass.GetChannel(Of DecodeStream)(handle)
+                If source Is Nothing OrElse frames = 0 Then Continue For
+                Dim frameBytes As Integer = source.Channels * 2
+                Dim done As Long = 0
+                given.TryGetValue(handle, done)
+                Dim kept As Byte() = Nothing
+                lastFrame.TryGetValue(handle, kept)
+                ' Source frames already read, and the last one that these output frames take
+                Dim alreadyRead As Long = source.Position \ frameBytes
+                Dim last As Long = (done + frames - 1) * source.SampleRate \ SampleRate
+                Dim data(CInt(Math.Max(0, last - alreadyRead + 1)) * frameBytes - 1) As Byte
+                Dim got As Integer = source.Read(data, data.Length) \ frameBytes
+                Dim f As Integer = 0
+                Do While f < frames
+                    ' Index into data; -1 is the frame kept from the read before
+                    Dim index As Long = (done + f) * source.SampleRate \ SampleRate - alreadyRead
+                    If index >= got OrElse (index < 0 AndAlso kept Is Nothing) Then Exit Do
+                    Dim frame As Byte() = If(index < 0, kept, data)
+                    Dim at As Integer = If(index < 0, 0, CInt(index * frameBytes))
+                    For c As Integer = 0 To Channels - 1
+                        mix(f * Channels + c) += BitConverter.ToInt16(frame, at + Math.Min(c, source.Channels - 1) * 2)
+                    Next
+                    f += 1
+                Loop
+                given(handle) = done + f
+                If got > 0 Then lastFrame(handle) = data.Skip((got - 1) * frameBytes).Take(frameBytes).ToArray
+                produced = Math.Max(produced, f)
+            Next
+            For i As Integer = 0 To produced * Channels - 1
+                Dim value As Short = CShort(Math.Max(Short.MinValue, Math.Min(Short.MaxValue, mix(i))))
+                buffer(i * 2) = CByte(value And &HFF)
+                buffer(i * 2 + 1) = CByte((value >> 8) And &HFF)
+            Next
+            Return produced * Channels * 2
+        End Function
     End Class
 
     Public NotInheritable Class BassMix

@@ -73,6 +73,13 @@ Namespace Un4seen.Bass
             Return pos / (channel.SampleRate * channel.Channels * 2.0)
         End Function
 
+        ''' <summary>Bytes of 16-bit PCM in the channel's format for a time in seconds.</summary>
+        Public Shared Function BASS_ChannelSeconds2Bytes(handle As Integer, pos As Double) As Long
+            Dim channel As Channel = GetChannel(Of Channel)(handle)
+            If channel Is Nothing Then Return -1
+            Return CLng(pos * channel.SampleRate) * channel.Channels * 2
+        End Function
+
         ''' <summary>Decoding channels are not played aloud: succeeds for a known stream.</summary>
         Public Shared Function BASS_ChannelPlay(handle As Integer, restart As Boolean) As Boolean
             Return GetChannel(Of Channel)(handle) IsNot Nothing
@@ -87,8 +94,10 @@ Namespace Un4seen.Bass
             Return If(playing, BASSActive.BASS_ACTIVE_PLAYING, BASSActive.BASS_ACTIVE_STOPPED)
         End Function
 
-        ''' <summary>Reads up to length bytes of 16-bit PCM; -1 for an unknown handle.</summary>
+        ''' <summary>Reads up to length bytes of 16-bit PCM from a stream or mixer; -1 for an unknown handle.</summary>
         Public Shared Function BASS_ChannelGetData(handle As Integer, buffer As Byte(), length As Integer) As Integer
+            Dim mixer As AddOn.Mix.MixerStream = GetChannel(Of AddOn.Mix.MixerStream)(handle)
+            If mixer IsNot Nothing Then Return mixer.Read(buffer, length)
             Dim stream As DecodeStream = GetChannel(Of DecodeStream)(handle)
             Return If(stream Is Nothing, -1, stream.Read(buffer, length))
         End Function
