@@ -605,8 +605,6 @@ Public Class frmMain
         ' TrimEnd removes any trailing run of the characters '.', 'w', 'a' and 'v'. For the
         ' expected "name.wf.wav" it stops at the 'f', giving "name.wf".
         bf.Filename = filename.TrimEnd(".wav".ToCharArray)
-        ' The WAV file holds no track boundaries: Save writes an empty marker list.
-        bf.Markers = New List(Of Double)
 
         With bf
             .WaveformData.RenderStart(False, BASSFlag.BASS_SAMPLE_FLOAT Or BASSFlag.BASS_STREAM_PRESCAN)
