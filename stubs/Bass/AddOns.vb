@@ -1,6 +1,7 @@
 ' Stand-in for the BASS library's add-ons (Un4seen.Bass.AddOn.Mix, .Enc, .Flac, .Wma), which no
 ' registry here serves. The mixer holds its sources and gives their data in its own format; the
-' encoder writes a PCM WAV file. No served package decodes FLAC or WMA, so those streams are never created (handle 0).
+' encoder writes a PCM WAV file. No served package decodes FLAC or WMA, so those streams are never
+' created (handle 0).
 
 Namespace Un4seen.Bass.AddOn.Mix
 
