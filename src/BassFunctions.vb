@@ -164,7 +164,7 @@ Public Class BassFunctions
         ' 44100 Hz stereo matches CD audio. The encoder writes the mixer's output as PCM to
         ' Filename plus ".wav".
         Dim mixerHandle As Integer = BassMix.BASS_Mixer_StreamCreate(44100, 2, BASSFlag.BASS_STREAM_DECODE)
-        Dim encoderHandle As Integer = Un4seen.Bass.AddOn.Enc.BassEnc.BASS_Encode_Start(mixerHandle, Filename & ".wav", BASSEncode.BASS_ENCODE_PCM, Nothing, System.IntPtr.Zero)
+        Dim encoderHandle As Integer = BassEnc.BASS_Encode_Start(mixerHandle, Filename & ".wav", BASSEncode.BASS_ENCODE_PCM, Nothing, IntPtr.Zero)
 
         ' Track numbers in the sequence start at 1, while the CD stream takes a zero-based index.
         For Each trackNumber As Integer In sequence
@@ -190,7 +190,7 @@ Public Class BassFunctions
                 Bass.BASS_ChannelGetData(streamHandle, audio, audio.Length)
 
                 ' Write to encoder
-                Un4seen.Bass.AddOn.Enc.BassEnc.BASS_Encode_Write(encoderHandle, audio, audio.Length)
+                BassEnc.BASS_Encode_Write(encoderHandle, audio, audio.Length)
 
                 ' NOTE: If you were to add more tracks in (further downstream), lengths will
                 '       have to be calculated differently
@@ -205,7 +205,7 @@ Public Class BassFunctions
         Next
 
         ' Free resources
-        Un4seen.Bass.AddOn.Enc.BassEnc.BASS_Encode_Stop(encoderHandle)
+        BassEnc.BASS_Encode_Stop(encoderHandle)
         Bass.BASS_StreamFree(mixerHandle)
         Bass.BASS_StreamFree(encoderHandle)
     End Sub
@@ -224,7 +224,7 @@ Public Class BassFunctions
 
         ' Create the main mixer channel to save into one file
         Dim mixerHandle As Integer = BassMix.BASS_Mixer_StreamCreate(44100, 2, BASSFlag.BASS_STREAM_DECODE)
-        Dim encoderHandle As Integer = Un4seen.Bass.AddOn.Enc.BassEnc.BASS_Encode_Start(mixerHandle, Filename & ".wav", BASSEncode.BASS_ENCODE_PCM, Nothing, System.IntPtr.Zero)
+        Dim encoderHandle As Integer = BassEnc.BASS_Encode_Start(mixerHandle, Filename & ".wav", BASSEncode.BASS_ENCODE_PCM, Nothing, IntPtr.Zero)
 
         For i As Integer = 0 To files.Count - 1
             Try
@@ -235,9 +235,9 @@ Public Class BassFunctions
                     Case files(i).EndsWith(".flac", StringComparison.CurrentCultureIgnoreCase)
                         streamHandle = BassFlac.BASS_FLAC_StreamCreateFile(files(i), 0, -1, BASSFlag.BASS_STREAM_DECODE)
                     Case files(i).EndsWith(".wav", StringComparison.CurrentCultureIgnoreCase)
-                        streamHandle = Un4seen.Bass.Bass.BASS_StreamCreateFile(files(i), 0, -1, BASSFlag.BASS_STREAM_DECODE)
+                        streamHandle = Bass.BASS_StreamCreateFile(files(i), 0, -1, BASSFlag.BASS_STREAM_DECODE)
                     Case files(i).EndsWith(".mp3", StringComparison.CurrentCultureIgnoreCase)
-                        streamHandle = Un4seen.Bass.Bass.BASS_StreamCreateFile(files(i), 0, -1, BASSFlag.BASS_STREAM_DECODE)
+                        streamHandle = Bass.BASS_StreamCreateFile(files(i), 0, -1, BASSFlag.BASS_STREAM_DECODE)
                 End Select
 
                 If streamHandle = 0 Then Continue For
@@ -260,7 +260,7 @@ Public Class BassFunctions
                     Bass.BASS_ChannelGetData(mixerHandle, audio, audio.Length)
 
                     ' Write to encoder
-                    Un4seen.Bass.AddOn.Enc.BassEnc.BASS_Encode_Write(encoderHandle, audio, audio.Length)
+                    BassEnc.BASS_Encode_Write(encoderHandle, audio, audio.Length)
 
                     ' NOTE: If you were to add more tracks in (further downstream), lengths will
                     '       have to be calculated differently
@@ -280,7 +280,7 @@ Public Class BassFunctions
         Next
 
         ' Free resources
-        Un4seen.Bass.AddOn.Enc.BassEnc.BASS_Encode_Stop(encoderHandle)
+        BassEnc.BASS_Encode_Stop(encoderHandle)
         Bass.BASS_StreamFree(mixerHandle)
         Bass.BASS_StreamFree(encoderHandle)
     End Sub
@@ -288,17 +288,17 @@ Public Class BassFunctions
     Public Function Peak() As Double
         Dim peakLevel As Short = 0
 
-        For Each ptr As WaveForm.WaveBuffer.Level In WaveformData.Wave.data
+        For Each level As WaveForm.WaveBuffer.Level In WaveformData.Wave.data
             ' Get the max value
-            If ptr.left = Short.MinValue Then
+            If level.left = Short.MinValue Then
                 If Short.MaxValue > peakLevel Then peakLevel = Short.MaxValue
-            ElseIf Math.Abs(ptr.left) > peakLevel Then
-                peakLevel = Math.Abs(ptr.left)
+            ElseIf Math.Abs(level.left) > peakLevel Then
+                peakLevel = Math.Abs(level.left)
             End If
-            If ptr.right = Short.MinValue Then
+            If level.right = Short.MinValue Then
                 If Short.MaxValue > peakLevel Then peakLevel = Short.MaxValue
-            ElseIf Math.Abs(ptr.right) > peakLevel Then
-                peakLevel = Math.Abs(ptr.right)
+            ElseIf Math.Abs(level.right) > peakLevel Then
+                peakLevel = Math.Abs(level.right)
             End If
 
             ' If already maxed, stop
@@ -313,20 +313,20 @@ Public Class BassFunctions
         Dim averageLevel As Double = 0
 
         Dim levels As WaveForm.WaveBuffer.Level() = WaveformData.Wave.data
-        For i As Integer = 0 To CInt(WaveformData.Wave.data.Length - 1)
+        For i As Integer = 0 To levels.Length - 1
             If levels(i).left = Short.MinValue Then
                 ' Running mean of both channels, new = (old * n + x) / (n + 1) with n values before
                 ' it: 2 * i before the left, 2 * i + 1 before the right. For example, old 100 at
                 ' n = 1 with x = 200 gives 150.
                 averageLevel = ((averageLevel * (2 * i)) + Short.MaxValue) / (2 * i + 1)
             Else
-                averageLevel = ((averageLevel * (2 * i)) + Math.Abs(WaveformData.Wave.data(i).left)) / (2 * i + 1)
+                averageLevel = ((averageLevel * (2 * i)) + Math.Abs(levels(i).left)) / (2 * i + 1)
             End If
 
             If levels(i).right = Short.MinValue Then
                 averageLevel = ((averageLevel * (2 * i + 1)) + Short.MaxValue) / (2 * i + 2)
             Else
-                averageLevel = ((averageLevel * (2 * i + 1)) + Math.Abs(WaveformData.Wave.data(i).right)) / (2 * i + 2)
+                averageLevel = ((averageLevel * (2 * i + 1)) + Math.Abs(levels(i).right)) / (2 * i + 2)
             End If
         Next
 
@@ -364,8 +364,8 @@ Public Class BassFunctions
             infoText.Append(filename(i) & ", ")
 
             ' Load the waveform
-            Dim tmp = Load(filename(i))
-            With tmp.WaveformData
+            Dim waveformFile = Load(filename(i))
+            With waveformFile.WaveformData
                 .ColorBackground = Color.Transparent
                 .ColorLeft = colours(i)
                 .ColorRight = colours(i)
@@ -377,8 +377,8 @@ Public Class BassFunctions
                 ' Only include the track markers if the settings allow
                 If My.Settings.DrawTrackBoundaries Then
                     .DrawMarker = WaveForm.MARKERDRAWTYPE.Line
-                    For j As Integer = 0 To tmp.Markers.Count - 1
-                        .AddMarker(String.Format("Pos {0}", j), tmp.Markers(j))
+                    For j As Integer = 0 To waveformFile.Markers.Count - 1
+                        .AddMarker(String.Format("Pos {0}", j), waveformFile.Markers(j))
                     Next
                 End If
 
@@ -390,14 +390,14 @@ Public Class BassFunctions
             End With
 
             ' Create the image
-            Dim partialImage As Bitmap = tmp.WaveformData.CreateBitmap(My.Settings.WaveformSize.Width - extraSpace, My.Settings.WaveformSize.Height, 0, tmp.WaveformData.FramesRendered, True)
+            Dim partialImage As Bitmap = waveformFile.WaveformData.CreateBitmap(My.Settings.WaveformSize.Width - extraSpace, My.Settings.WaveformSize.Height, 0, waveformFile.WaveformData.FramesRendered, True)
 
             ' Draw the image onto the final image
             graphic.DrawImage(partialImage, New Point(If(IsNothing(offset), 0, offset(i)), 0))
             partialImage.Dispose()
 
             ' Get the peak value
-            peaks.Add(tmp.Peak)
+            peaks.Add(waveformFile.Peak)
         Next
 
         ' Cleanup file list
@@ -453,7 +453,7 @@ Public Class BassFunctions
         End With
 
         ' Set the creator
-        Dim tmpByte() As Byte = Encoding.Default.GetBytes("CDWaveform" & vbNullChar)
+        Dim tagValue() As Byte = Encoding.Default.GetBytes("CDWaveform" & vbNullChar)
         ' PropertyItem has no public constructor, so one is made uninitialized and every field is
         ' set by hand.
         infoItem = CType(FormatterServices.GetUninitializedObject(GetType(PropertyItem)), PropertyItem)
@@ -461,20 +461,20 @@ Public Class BassFunctions
         ' it.
         infoItem.Id = &H131
         infoItem.Type = PropertyTypeEnum.AsciiString
-        infoItem.Len = tmpByte.Length
-        infoItem.Value = tmpByte
+        infoItem.Len = tagValue.Length
+        infoItem.Value = tagValue
         Try
-        combinedImage.SetPropertyItem(infoItem)
+            combinedImage.SetPropertyItem(infoItem)
 
-        ' Set the "comments"
-        tmpByte = Encoding.Default.GetBytes(infoText.ToString & vbNullChar)
-        infoItem = CType(FormatterServices.GetUninitializedObject(GetType(PropertyItem)), PropertyItem)
-        ' EXIF tag 0x9286 is UserComment, which holds the file, gain and offset lists built above.
-        infoItem.Id = &H9286
-        infoItem.Type = PropertyTypeEnum.AsciiString
-        infoItem.Len = tmpByte.Length
-        infoItem.Value = tmpByte
-        combinedImage.SetPropertyItem(infoItem)
+            ' Set the "comments"
+            tagValue = Encoding.Default.GetBytes(infoText.ToString & vbNullChar)
+            infoItem = CType(FormatterServices.GetUninitializedObject(GetType(PropertyItem)), PropertyItem)
+            ' EXIF tag 0x9286 is UserComment, which holds the file, gain and offset lists built above.
+            infoItem.Id = &H9286
+            infoItem.Type = PropertyTypeEnum.AsciiString
+            infoItem.Len = tagValue.Length
+            infoItem.Value = tagValue
+            combinedImage.SetPropertyItem(infoItem)
         Catch ex As NotSupportedException
             ' The graphics library holds no property items (libgdiplus): the image is saved without the tags.
         End Try
