@@ -75,7 +75,6 @@ Public Class frmBatchProcess
     Private Sub bw_DoWork(sender As Object, e As DoWorkEventArgs) Handles bw.DoWork
         Try
             Dim args As WorkerArgs = e.Argument
-            Dim di As New DirectoryInfo(args.RootFolder)
 
             ProcessFolder(args.RootFolder, args.CreateImage, args.Recursive, args.SkipPreviouslyProcessed)
         Finally
@@ -101,35 +100,35 @@ Public Class frmBatchProcess
     End Sub
 
     Private Sub ProcessFolder(ByVal foldername As String, ByVal createImage As Boolean, ByVal recursive As Boolean, ByVal skipPrevious As Boolean)
-        Dim BASS As BassFunctions
+        Dim bf As BassFunctions
         Dim di As New DirectoryInfo(foldername)
         ' The data file goes inside the folder itself, named after the parent and the folder. For
         ' example, C:\Music\Album gives C:\Music\Album\Music - Album.wf. A drive root has no
         ' parent, so only its own name is used.
-        Dim outputFilename = IO.Path.Combine(di.FullName, String.Format("{0}{1}.wf", If(di.Parent Is Nothing, "", di.Parent.Name & " - "), di.Name))
+        Dim outputFilename = Path.Combine(di.FullName, String.Format("{0}{1}.wf", If(di.Parent Is Nothing, "", di.Parent.Name & " - "), di.Name))
         ' Only files directly in this folder count, and any file counts, including a previous .wf.
         If di.GetFiles.Count > 0 Then
             If File.Exists(outputFilename) AndAlso skipPrevious Then
                 ' The indent is two spaces per backslash in the full path. For example,
                 ' C:\Music\Album has two backslashes and gets four spaces.
-                bw.ReportProgress(1, String.Format("Skipping {0} {1} (previously processed)", New String(Chr(&H20), di.FullName.ToCharArray.Where(Function(x) x = "\").Count * 2), di.Name) & vbCrLf)
+                bw.ReportProgress(1, String.Format("Skipping {0} {1} (previously processed)", New String(" "c, di.FullName.ToCharArray.Where(Function(x) x = "\").Count * 2), di.Name) & vbCrLf)
             Else
-                bw.ReportProgress(1, String.Format("Processing {0} {1}", New String(Chr(&H20), di.FullName.ToCharArray.Where(Function(x) x = "\").Count * 2), di.Name) & vbCrLf)
+                bw.ReportProgress(1, String.Format("Processing {0} {1}", New String(" "c, di.FullName.ToCharArray.Where(Function(x) x = "\").Count * 2), di.Name) & vbCrLf)
 
                 Try
-                    BASS = New BassFunctions() With {.Filename = outputFilename}
-                    BASS.ReadTracksFromFolder(foldername)
-                    BASS.WaveformData = New Un4seen.Bass.Misc.WaveForm(BASS.Filename & ".wav")
+                    bf = New BassFunctions() With {.Filename = outputFilename}
+                    bf.ReadTracksFromFolder(foldername)
+                    bf.WaveformData = New Un4seen.Bass.Misc.WaveForm(bf.Filename & ".wav")
 
-                    With BASS
+                    With bf
                         .WaveformData.RenderStart(False, Un4seen.Bass.BASSFlag.BASS_SAMPLE_FLOAT Or Un4seen.Bass.BASSFlag.BASS_STREAM_PRESCAN)
-                        .Save(BASS.Filename)
+                        .Save(bf.Filename)
 
-                        If Not My.Settings.DoNotDeleteWave Then File.Delete(BASS.Filename & ".wav")
+                        If Not My.Settings.DoNotDeleteWave Then File.Delete(bf.Filename & ".wav")
 
                         ' The image is built only if Save left a .wf file on disk.
-                        If createImage AndAlso File.Exists(BASS.Filename) Then
-                            BassFunctions.CreateWaveformImage({BASS.Filename}, IO.Path.ChangeExtension(BASS.Filename, ".jpg"), Nothing, Nothing, Nothing)
+                        If createImage AndAlso File.Exists(bf.Filename) Then
+                            BassFunctions.CreateWaveformImage({bf.Filename}, Path.ChangeExtension(bf.Filename, ".jpg"), Nothing, Nothing, Nothing)
                         End If
                     End With
                 Catch ex As Exception
@@ -139,7 +138,7 @@ Public Class frmBatchProcess
             End If
 
         Else
-            bw.ReportProgress(1, String.Format("Skipping {0} {1} (empty folder)", New String(Chr(&H20), di.FullName.ToCharArray.Where(Function(x) x = "\").Count * 2), di.Name) & vbCrLf)
+            bw.ReportProgress(1, String.Format("Skipping {0} {1} (empty folder)", New String(" "c, di.FullName.ToCharArray.Where(Function(x) x = "\").Count * 2), di.Name) & vbCrLf)
         End If
 
         ' Cancellation is checked only between folders, so a folder already being rendered always
@@ -147,7 +146,7 @@ Public Class frmBatchProcess
         If Not bw.CancellationPending Then
             If recursive Then
                 ' Subfolders with the System attribute are skipped.
-                For Each dirinfo In di.GetDirectories.Where(Function(x) Not ((x.Attributes And FileAttributes.System) <> 0))
+                For Each dirinfo In di.GetDirectories.Where(Function(x) (x.Attributes And FileAttributes.System) = 0)
                     Try
                         ProcessFolder(dirinfo.FullName, createImage, recursive, skipPrevious)
                     Catch ex As UnauthorizedAccessException
