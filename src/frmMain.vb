@@ -94,16 +94,16 @@ Public Class frmMain
         fbatch.ShowDialog(Me)
     End Sub
     Private Sub mnuGenerateWithOptions_Click(sender As Object, e As EventArgs) Handles mnuGenerateWithOptions.Click
-        Dim fll As New List(Of String)
+        Dim files As New List(Of String)
 
         For Each item As Object In lstWaveforms.SelectedItems
             Dim fn As String = item
 
-            fll.Add(Path.Combine(lstWaveforms.Tag, fn + ".wf"))
+            files.Add(Path.Combine(lstWaveforms.Tag, fn + ".wf"))
         Next
 
-        If fll.Count <> 0 Then
-            Dim fGenOptions As New frmGenerateOptions(fll.ToArray)
+        If files.Count <> 0 Then
+            Dim fGenOptions As New frmGenerateOptions(files.ToArray)
 
             fGenOptions.ShowDialog(Me)
         End If
@@ -253,18 +253,18 @@ Public Class frmMain
     End Sub
 
     Private Sub cmdRenderWaveform_Click(sender As Object, e As EventArgs) Handles cmdRenderWaveform.Click
-        Dim fll As New List(Of String)
+        Dim files As New List(Of String)
 
         For Each item As Object In lstWaveforms.SelectedItems
             Dim fn As String = item
 
-            fll.Add(Path.Combine(lstWaveforms.Tag, fn + ".wf"))
+            files.Add(Path.Combine(lstWaveforms.Tag, fn + ".wf"))
         Next
 
-        If fll.Count <> 0 AndAlso dlgSaveImage.ShowDialog() = DialogResult.OK Then
+        If files.Count <> 0 AndAlso dlgSaveImage.ShowDialog() = DialogResult.OK Then
             My.Settings.LastSaveImage = Path.GetDirectoryName(dlgSaveImage.FileName)
             ' The three Nothing arguments select the defaults used by CreateWaveformImage.
-            BassFunctions.CreateWaveformImage(fll.ToArray, dlgSaveImage.FileName, Nothing, Nothing, Nothing)
+            BassFunctions.CreateWaveformImage(files.ToArray, dlgSaveImage.FileName, Nothing, Nothing, Nothing)
             ' Opens the saved image in the program associated with its file type.
             Process.Start(dlgSaveImage.FileName)
         End If
@@ -527,7 +527,6 @@ Public Class frmMain
 
     'Reading functions 
     Private Sub ReadCDBackground()
-        Dim bf As New BassFunctions
         With pbReading
             ' Starts the bar at 1 of 100 to show activity until the track count arrives.
             .Value = 0
@@ -538,7 +537,6 @@ Public Class frmMain
         If dlgSaveWaveform.ShowDialog = DialogResult.OK Then
             Dim savePath As String
 
-            bf.Markers = New List(Of Double)   'Reset markers in file
             savePath = dlgSaveWaveform.FileName
             My.Settings.lastSaveWaveform = Path.GetDirectoryName(savePath)
             DisableForm()
@@ -551,7 +549,7 @@ Public Class frmMain
             AddHandler bw.DoWork, AddressOf bw_DoWorkCD
             ' When no tracks were picked, TryCast yields Nothing, which matches the "All Tracks"
             ' label. The drive letter is the first two characters of the item text, such as "D:".
-            bw.RunWorkerAsync(New frmMain.DoWorkCDArgs(lstCDDrive.SelectedIndex, TryCast(cmdTrackSelection.Tag, List(Of Integer)), lstCDDrive.SelectedItem.ToString.Substring(0, 2), savePath))
+            bw.RunWorkerAsync(New DoWorkCDArgs(lstCDDrive.SelectedIndex, TryCast(cmdTrackSelection.Tag, List(Of Integer)), lstCDDrive.SelectedItem.ToString.Substring(0, 2), savePath))
         End If
     End Sub
     ''' <summary>
@@ -573,7 +571,6 @@ Public Class frmMain
     End Class
 
     Private Sub ReadFolderBackground()
-        Dim bf As New BassFunctions
         With pbReading
             .Value = 0
             .Maximum = 100
@@ -583,7 +580,6 @@ Public Class frmMain
         If dlgSaveWaveform.ShowDialog = DialogResult.OK Then
             Dim savePath As String
 
-            bf.Markers = New List(Of Double)   'Reset markers in file
             savePath = dlgSaveWaveform.FileName
             My.Settings.lastSaveWaveform = Path.GetDirectoryName(savePath)
             DisableForm()
